@@ -10,7 +10,7 @@ Public Class CLS_DataAccessLayer
     ''' initialiser.
     ''' </summary>
     Public Sub New()
-        Con = New SqlConnection("Data Source = db-server.example\SQLEXPRESS;Initial Catalog = DBTurbo5;Integrated Security = True")
+        Con = New SqlConnection(Configuration.ConfigurationManager.ConnectionStrings("DBTurbo5").ConnectionString)
     End Sub
     Public Sub Open()
         If Con.State = ConnectionState.Open Then Return

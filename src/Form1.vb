@@ -63,11 +63,11 @@ Public Class Form1
 
         If dlg.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             Try
+                ' Load reads the chosen path and throws if the file is not a readable image.
+                PbCust_image.Load(dlg.FileName)
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             End Try
-            ' Load reads the chosen path and throws if the file is not a readable image.
-            PbCust_image.Load(dlg.FileName)
 
         End If
     End Sub
@@ -103,6 +103,10 @@ Public Class Form1
         If dt.Rows.Count > 0 Then
             With DGV_Customers
                 .DataSource = dt
+                ' Mono's grid makes no column for a Byte() field. The photo's image column goes last,
+                ' where .NET puts it and where Format_dgv and Fill_Tools_CurrentRow expect it.
+                If .Columns.Contains("Cust_image") Then .Columns.Remove("Cust_image")
+                .Columns.Add(New DataGridViewImageColumn With {.Name = "Cust_image", .DataPropertyName = "Cust_image"})
             End With
         End If
     End Sub
@@ -127,6 +131,8 @@ Public Class Form1
         ' Starts half a screen height above the top edge and nearly transparent so Timer1 can
         ' slide it in. Example: a 1080 px screen gives Top = -540.
         Me.Top = -(Val(Screen.PrimaryScreen.Bounds.Height) / 2)
+        ' Mono centres a CenterScreen form again after Load, which would undo this Top; Manual keeps it.
+        Me.StartPosition = FormStartPosition.Manual
         Me.Opacity = 0.01
         Timer1.Enabled = True
         Timer1.Interval = 25
@@ -161,9 +167,6 @@ Public Class Form1
         PbCust_image.Image = Nothing
     End Sub
     Private Sub Fill_Tools_DataBindings()
-        ' This local instance shadows the form-level field of the same name for the rest of this
-        ' method.
-        Dim _cls_customers As New CLS_CUSTOMERS
         Dim _DataTable As New DataTable
         _DataTable.Clear()
         _DataTable = _cls_customers.Select_Customers
@@ -335,6 +338,9 @@ Public Class Form1
             ' range and DateTimePicker1 as the end.
             .DataSource = _cls_customers.SearchBetweenTwoDate_Customers(DtpDateAgree.Value, DateTimePicker1.Value)
         End With
+    End Sub
+    Private Sub DateTimePicker1_CloseUp(sender As Object, e As EventArgs) Handles DateTimePicker1.CloseUp
+        Fill_dgv_2Date_Customers()
     End Sub
     Private Sub Search_Customers()
         ' Val reads leading digits only. "12abc" searches ID 12 and "abc" searches ID 0.

@@ -1,13 +1,6 @@
-Imports copy_paste
-
 ' The calls of CLS_CUSTOMERS and CLS_DataAccessLayer that no window makes, against the database.
 Public Class CustomersTests
     ReadOnly Customers As New CLS_CUSTOMERS
-
-    Function Added(name As String) As Integer
-        Customers.Add_Record(name, True, 7, 2, "Street 1", "0123456789", "a@b.c", #2024-03-05#, "note", {1, 2, 3})
-        Return Customers.EcxuteScalarQuery("Select Max(CustomersID) From Customers", Nothing)
-    End Function
 
     <Fact>
     Sub Search_by_number_returns_the_stored_customer()
@@ -16,7 +9,7 @@ Public Class CustomersTests
         Assert.Equal({id, True, 7, 2, "Street 1", "0123456789", "a@b.c", #2024-03-05#, "note"},
                      {row("CustomersID"), row("SocialStatus"), row("CountreID"), row("CityID"), row("Address"), row("Mobile"), row("Email"), row("DateAgree"), row("Notee")})
         Assert.StartsWith("Search ", row("CustomersName"))
-        Assert.Equal(New Byte() {1, 2, 3}, row("Cust_image"))
+        Assert.Equal(Photo(), row("Cust_image"))
         Assert.Equal(CStr(id), Customers.EcxuteScalarStored("SearchCustomers", {New SqlClient.SqlParameter("@CustomersID", id)}))
     End Sub
 

@@ -1,5 +1,3 @@
-Imports copy_paste
-
 ' The rules that the window jobs rest on and that need no database.
 Public Class RulesTests
     ReadOnly Layer As New CLS_DataAccessLayer

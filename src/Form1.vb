@@ -339,7 +339,8 @@ Public Class Form1
             .DataSource = _cls_customers.SearchBetweenTwoDate_Customers(DtpDateAgree.Value, DateTimePicker1.Value)
         End With
     End Sub
-    Private Sub DateTimePicker1_CloseUp(sender As Object, e As EventArgs) Handles DateTimePicker1.CloseUp
+    ' Mono raises no CloseUp; it gives the picker the focus back as its calendar closes.
+    Private Sub DateTimePicker1_CloseUp(sender As Object, e As EventArgs) Handles DateTimePicker1.CloseUp, DateTimePicker1.GotFocus
         Fill_dgv_2Date_Customers()
     End Sub
     Private Sub Search_Customers()

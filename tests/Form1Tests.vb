@@ -160,7 +160,7 @@ Public Class Form1Tests
         Dim main = Shown()
         main.DtpDateAgree.Value = #1990-01-01#
         main.DateTimePicker1.Value = #1990-01-10#
-        Raise(main.DateTimePicker1, "OnCloseUp")
+        Assert.True(main.DateTimePicker1.Focus())
         Assert.Equal({tag & "01", tag & "05", tag & "10"}, Names(main))
     End Sub
 

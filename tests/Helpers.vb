@@ -42,7 +42,7 @@ Module Helpers
         Return captions
     End Function
 
-    ''' <summary>Raises a control's event as the mouse would, through its On method (OnClick, OnCloseUp).</summary>
+    ''' <summary>Raises a control's event as the mouse would, through its On method, such as OnClick.</summary>
     Sub Raise(control As Control, method As String)
         control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
     End Sub

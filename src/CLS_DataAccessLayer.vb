@@ -61,8 +61,11 @@ Public Class CLS_DataAccessLayer
         ' The connection is opened just for this command and closed after it. Open does nothing if
         ' the connection is already open.
         Open()
-        Cmd.ExecuteNonQuery()
-        Close()
+        Try
+            Cmd.ExecuteNonQuery()
+        Finally
+            Close()
+        End Try
     End Sub
 
     Public Sub ExecuteCommandQuery(Txt As String, Param As SqlParameter())
@@ -74,8 +77,11 @@ Public Class CLS_DataAccessLayer
             Cmd.Parameters.AddRange(Param)
         End If
         Open()
-        Cmd.ExecuteNonQuery()
-        Close()
+        Try
+            Cmd.ExecuteNonQuery()
+        Finally
+            Close()
+        End Try
     End Sub
 
     Public Function EcxuteScalarStored(SP As String, Param As SqlParameter()) As Object
@@ -86,14 +92,19 @@ Public Class CLS_DataAccessLayer
         Cmd.CommandText = SP
         If Param IsNot Nothing Then Cmd.Parameters.AddRange(Param)
         Open()
-        If Cmd.ExecuteScalar IsNot DBNull.Value Then
-            Result = Cmd.ExecuteScalar
-        Else
-            ' Result is a String, so a DBNull result is returned as "0" and any other value as its
-            ' text.
-            Result = 0
-        End If
-        Close()
+        Try
+            ' The command runs once, so a procedure that changes data applies its change once.
+            Dim Scalar As Object = Cmd.ExecuteScalar
+            If Scalar IsNot DBNull.Value Then
+                Result = Scalar
+            Else
+                ' Result is a String, so a DBNull result is returned as "0" and any other value as its
+                ' text.
+                Result = 0
+            End If
+        Finally
+            Close()
+        End Try
         Return Result
     End Function
     Public Function EcxuteScalarQuery(Txt As String, Param As SqlParameter()) As Object
@@ -104,12 +115,16 @@ Public Class CLS_DataAccessLayer
         Cmd.CommandText = Txt
         If Param IsNot Nothing Then Cmd.Parameters.AddRange(Param)
         Open()
-        If Cmd.ExecuteScalar IsNot DBNull.Value Then
-            Result = Cmd.ExecuteScalar
-        Else
-            Result = 0
-        End If
-        Close()
+        Try
+            Dim Scalar As Object = Cmd.ExecuteScalar
+            If Scalar IsNot DBNull.Value Then
+                Result = Scalar
+            Else
+                Result = 0
+            End If
+        Finally
+            Close()
+        End Try
         Return Result
 
     End Function

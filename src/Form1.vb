@@ -173,7 +173,7 @@ Public Class Form1
         ' Control i binds its property ListOfDataMember(i) to column ListOfDataField(i). The three
         ' arrays must stay the same length and order.
         Dim ListOfControls As Control() = {LblCustomersID, TxtCustomersName, Chkstatus, Cmbcitycode, TxtAddress, TxtMobile, TxtEmail, DtpDateAgree, TxtNotee, PbCust_image}
-        Dim ListOfDataMember As String() = {"Text", "Text", "Text", "Text", "Text", "Text", "Text", "Value", "Text", "Image"}
+        Dim ListOfDataMember As String() = {"Text", "Text", "Checked", "Text", "Text", "Text", "Text", "Value", "Text", "Image"}
         Dim ListOfDataField As String() = {"CustomersID", "CustomersName", "SocialStatus", "CityName", "Address", "Mobile", "Email", "DateAgree", "Notee", "Cust_image"}
         _cls_customers.Fill_Tools_DataBindings(ListOfControls, ListOfDataMember, _DataTable, ListOfDataField)
     End Sub
@@ -369,6 +369,8 @@ Public Class Form1
             If _cls_customers.Cust_image IsNot Nothing Then
                 ImageArray = _cls_customers.Cust_image
                 _Stream.Write(ImageArray, 0, ImageArray.Length)
+                ' Write leaves the position at the end; the image is read from the start.
+                _Stream.Position = 0
                 PbCust_image.Image = Image.FromStream(_Stream)
             Else
                 PbCust_image.Image = Nothing

@@ -59,16 +59,18 @@ Public Class Form1Tests
 
     <Fact>
     Sub Browse_buttons_move_the_fields()
-        Added("Browse " & Guid.NewGuid.ToString)
-        Added("Browse " & Guid.NewGuid.ToString)
+        Added("Browse " & Guid.NewGuid.ToString, True)
+        Added("Browse " & Guid.NewGuid.ToString, False)
         Dim main = Shown()
         Dim all = Names(main)
         main.btnNext.PerformClick()
         Assert.Equal(all(1), main.TxtCustomersName.Text)
         main.btnLast.PerformClick()
         Assert.Equal(all.Last, main.TxtCustomersName.Text)
+        Assert.False(main.Chkstatus.Checked)
         main.btnPrevious.PerformClick()
         Assert.Equal(all(all.Count - 2), main.TxtCustomersName.Text)
+        Assert.True(main.Chkstatus.Checked)
         main.btnFirst.PerformClick()
         Assert.Equal(all(0), main.TxtCustomersName.Text)
     End Sub

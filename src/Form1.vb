@@ -9,10 +9,10 @@ Imports System.Data.Common
 Public Class Form1
     Public _cls_customers As New CLS_CUSTOMERS
     Dim dt As New DataTable
-    Public m_wirdowstae As FormWindowState = FormWindowState.Normal
+    Public m_WindowState As FormWindowState = FormWindowState.Normal
     Public m_Mousepressed As Boolean = False
     Public m_oldx, m_oldy As Integer
-    Private Sub ct1_mousedoun(sender As Object, e As MouseEventArgs)
+    Private Sub Form1_MouseDown(sender As Object, e As MouseEventArgs)
 
         ' Screen coordinates are used because client coordinates shift as the form moves, which
         ' would make the deltas jitter.
@@ -21,13 +21,13 @@ Public Class Form1
         m_oldy = ppt.Y
         m_Mousepressed = True
     End Sub
-    Private Sub ct1_mouseUp(sender As Object, e As MouseEventArgs)
+    Private Sub Form1_MouseUp(sender As Object, e As MouseEventArgs)
         m_Mousepressed = False
     End Sub
-    Private Sub ct1_mousemove(sender As Object, e As MouseEventArgs)
+    Private Sub Form1_MouseMove(sender As Object, e As MouseEventArgs)
         ' These handlers are attached to the form only, so a drag starts from the form's bare
         ' surface and not from child controls.
-        If m_Mousepressed AndAlso Not m_wirdowstae = FormWindowState.Minimized Then
+        If m_Mousepressed AndAlso Not m_WindowState = FormWindowState.Minimized Then
 
             Dim ppt As Point = Me.PointToScreen(e.Location)
             ' Moves the form by the cursor's movement since the last event, then stores the new
@@ -41,9 +41,9 @@ Public Class Form1
         InitializeComponent()
         ' Wired in code rather than with Handles. With FormBorderStyle None there is no title bar,
         ' so these handlers let the form be dragged.
-        AddHandler Me.MouseDown, AddressOf ct1_mousedoun
-        AddHandler Me.MouseMove, AddressOf ct1_mousemove
-        AddHandler Me.MouseUp, AddressOf ct1_mouseUp
+        AddHandler Me.MouseDown, AddressOf Form1_MouseDown
+        AddHandler Me.MouseMove, AddressOf Form1_MouseMove
+        AddHandler Me.MouseUp, AddressOf Form1_MouseUp
     End Sub
     Private Sub Cust_imageLbl_Click(sender As Object, e As EventArgs) Handles Cust_imageLbl.Click
 

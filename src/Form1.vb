@@ -239,15 +239,15 @@ Public Class Form1
         If _cls_customers.Ascertain_Items_Count("CustomersName", "Customers", TxtCustomersName.Text.Trim, "بيانات السجل موجودة من السابق") > 0 Then Exit Sub
 
         Dim _strmImage As New MemoryStream
-        Dim _imgeArray() As Byte
+        Dim _imageArray() As Byte
         If PbCust_image.Image IsNot Nothing Then
             ' RawFormat keeps the stored bytes in the image's own encoding.
             PbCust_image.Image.Save(_strmImage, PbCust_image.Image.RawFormat)
-            _imgeArray = _strmImage.ToArray()
+            _imageArray = _strmImage.ToArray()
         Else
-            _imgeArray = Nothing
+            _imageArray = Nothing
         End If
-        _cls_customers.Add_Record(TxtCustomersName.Text, Chkstatus.CheckState, TxtCountreID.Text, TxtCityID.Text, TxtAddress.Text, TxtMobile.Text, TxtEmail.Text, DtpDateAgree.Value, TxtNotee.Text, _imgeArray)
+        _cls_customers.Add_Record(TxtCustomersName.Text, Chkstatus.CheckState, TxtCountreID.Text, TxtCityID.Text, TxtAddress.Text, TxtMobile.Text, TxtEmail.Text, DtpDateAgree.Value, TxtNotee.Text, _imageArray)
         MsgBox("تم إضافة السجل بنجاح", MsgBoxStyle.Information, "حفظ")
         ' Re-running the load refills the city lists and the grid, and also restarts the slide-in
         ' from above the screen.
@@ -281,11 +281,9 @@ Public Class Form1
 
     Private Sub Set_Value()
         Dim _strmImage As New MemoryStream
-        Dim _imgeArray() As Byte
         If PbCust_image.Image IsNot Nothing Then
             PbCust_image.Image.Save(_strmImage, PbCust_image.Image.RawFormat)
-            _imgeArray = _strmImage.ToArray()
-            _cls_customers.Cust_image = _imgeArray
+            _cls_customers.Cust_image = _strmImage.ToArray()
         Else
             _cls_customers.Cust_image = Nothing
         End If
@@ -303,11 +301,10 @@ Public Class Form1
 
     Private Sub Get_Value()
         If _cls_customers.Cust_image IsNot Nothing Then
-            Dim _Btyes() As Byte = _cls_customers.Cust_image
             ' The stream is not disposed because an image made by Image.FromStream needs its
             ' stream open for the image's lifetime.
-            Dim _StreamMimg As New MemoryStream(_Btyes)
-            PbCust_image.Image = Image.FromStream(_StreamMimg)
+            Dim _StreamImage As New MemoryStream(_cls_customers.Cust_image)
+            PbCust_image.Image = Image.FromStream(_StreamImage)
         Else
             PbCust_image.Image = Nothing
         End If

@@ -184,7 +184,7 @@ Public Class CLS_CUSTOMERS
 
 
         ' The parameter names must match those declared by the InsertCustomers procedure.
-        ExcuteeCommandStored("InsertCustomers", P)
+        ExecuteCommandStored("InsertCustomers", P)
     End Sub
 #End Region
 
@@ -247,7 +247,7 @@ Public Class CLS_CUSTOMERS
         Dim P(0) As SqlParameter
         P(0) = New SqlParameter("@CustomersID", SqlDbType.Int) With {.Value = CustomersID}
 
-        ExcuteeCommandStored("DeleteCustomers", P)
+        ExecuteCommandStored("DeleteCustomers", P)
     End Sub
 #End Region
 
@@ -353,7 +353,7 @@ Public Class CLS_CUSTOMERS
         Dim P(0) As SqlParameter
         P(0) = New SqlParameter("@SocialStatus", SqlDbType.Bit) With {.Value = SocialStatus}
 
-        Select_Count_CustomersID = CInt(EcxuteScalarQuery("Select Count(CustomersID) From Customers Where SocialStatus  =  @SocialStatus ", P))
+        Select_Count_CustomersID = CInt(ExecuteScalarQuery("Select Count(CustomersID) From Customers Where SocialStatus  =  @SocialStatus ", P))
 
         Return Select_Count_CustomersID
     End Function

@@ -50,7 +50,7 @@ Public Class CLS_DataAccessLayer
         Return dt
     End Function
 
-    Public Sub ExcuteeCommandStored(SP As String, Param As SqlParameter())
+    Public Sub ExecuteCommandStored(SP As String, Param As SqlParameter())
         Dim Cmd As New SqlCommand
         Cmd.Connection = Con
         Cmd.CommandType = CommandType.StoredProcedure
@@ -84,7 +84,7 @@ Public Class CLS_DataAccessLayer
         End Try
     End Sub
 
-    Public Function EcxuteScalarStored(SP As String, Param As SqlParameter()) As Object
+    Public Function ExecuteScalarStored(SP As String, Param As SqlParameter()) As Object
         Dim Cmd As New SqlCommand
         Dim Result As String
         Cmd.Connection = Con
@@ -107,7 +107,7 @@ Public Class CLS_DataAccessLayer
         End Try
         Return Result
     End Function
-    Public Function EcxuteScalarQuery(Txt As String, Param As SqlParameter()) As Object
+    Public Function ExecuteScalarQuery(Txt As String, Param As SqlParameter()) As Object
         Dim Cmd As New SqlCommand
         Dim Result As String
         Cmd.Connection = Con
@@ -313,7 +313,7 @@ Public Class CLS_DataAccessLayer
         MyParm(0) = New SqlParameter("@" & _Field, SqlDbType.NVarChar, -1)
         MyParm(0).Value = _Field_Tool
         ' The scalar comes back as a string and is converted to Integer here.
-        Count = EcxuteScalarQuery("Select Count(" & _Field & ") From " & _TableName & " Where " & _Field & " =@" & _Field, MyParm)
+        Count = ExecuteScalarQuery("Select Count(" & _Field & ") From " & _TableName & " Where " & _Field & " =@" & _Field, MyParm)
         If Count > 0 Then
             MessageBox.Show(Msg_Ascertain, "تنبيه", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.RightAlign)
         End If

@@ -10,13 +10,13 @@ Public Class CustomersTests
                      {row("CustomersID"), row("SocialStatus"), row("CountreID"), row("CityID"), row("Address"), row("Mobile"), row("Email"), row("DateAgree"), row("Notee")})
         Assert.StartsWith("Search ", row("CustomersName"))
         Assert.Equal(Photo(), row("Cust_image"))
-        Assert.Equal(CStr(id), Customers.EcxuteScalarStored("SearchCustomers", {New SqlClient.SqlParameter("@CustomersID", id)}))
-        ' A procedure that changes data runs once through EcxuteScalarStored.
+        Assert.Equal(CStr(id), Customers.ExecuteScalarStored("SearchCustomers", {New SqlClient.SqlParameter("@CustomersID", id)}))
+        ' A procedure that changes data runs once through ExecuteScalarStored.
         Dim name = "Scalar " & Guid.NewGuid.ToString
         Dim values As New Dictionary(Of String, Object) From {{"@CustomersName", name}, {"@SocialStatus", True}, {"@CountreID", 7}, {"@CityID", 2}, {"@Address", "Street 1"},
             {"@Mobile", "0123456789"}, {"@Email", "a@b.c"}, {"@DateAgree", "2024-03-05"}, {"@Notee", "note"}, {"@Cust_image", DBNull.Value}}
-        Customers.EcxuteScalarStored("InsertCustomers", values.Select(Function(v) New SqlClient.SqlParameter(v.Key, v.Value)).ToArray())
-        Assert.Equal("1", Customers.EcxuteScalarQuery("Select Count(CustomersID) From Customers Where CustomersName = @Name", {New SqlClient.SqlParameter("@Name", name)}))
+        Customers.ExecuteScalarStored("InsertCustomers", values.Select(Function(v) New SqlClient.SqlParameter(v.Key, v.Value)).ToArray())
+        Assert.Equal("1", Customers.ExecuteScalarQuery("Select Count(CustomersID) From Customers Where CustomersName = @Name", {New SqlClient.SqlParameter("@Name", name)}))
     End Sub
 
     <Fact>

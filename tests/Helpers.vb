@@ -23,7 +23,7 @@ Module Helpers
     Function Added(name As String, Optional status As Boolean = True, Optional agreed As Date = #2024-03-05#) As Integer
         Dim customers As New CLS_CUSTOMERS
         customers.Add_Record(name, status, 7, 2, "Street 1", "0123456789", "a@b.c", agreed, "note", Photo())
-        Return customers.EcxuteScalarQuery("Select Max(CustomersID) From Customers", Nothing)
+        Return customers.ExecuteScalarQuery("Select Max(CustomersID) From Customers", Nothing)
     End Function
 
     ''' <summary>Runs action, answering each message box it shows with result; returns their captions.</summary>

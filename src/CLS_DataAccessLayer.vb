@@ -2,12 +2,11 @@ Imports System.Data.SqlClient
 
 Public Class CLS_DataAccessLayer
 
-    Public Con As New SqlConnection
+    Public Con As SqlConnection
 
 
     ''' <summary>
-    ''' Each instance holds its own connection, which replaces the one made by the field
-    ''' initialiser.
+    ''' Each instance holds its own connection.
     ''' </summary>
     Public Sub New()
         Con = New SqlConnection(Configuration.ConfigurationManager.ConnectionStrings("DBTurbo5").ConnectionString)
@@ -243,42 +242,42 @@ Public Class CLS_DataAccessLayer
             If Char.IsControl(e.KeyChar) Then
                 Return
             End If
-            Dim S As String = ""
-            Dim Number As String = ""
-            ' Z is the longest text allowed. It starts at _Length and grows by 1 for a "-" and by
-            ' 1 plus _Decimal once a "." is typed. For example, _Length 5, _Decimal 2 and text
-            ' "-12." give Z = 5 + 1 + 3 = 9.
-            Dim Z As Integer = _Length
+            Dim DecimalPoint As String = ""
+            Dim MinusSign As String = ""
+            ' MaxLength starts at _Length and grows by 1 for a "-" and by 1 plus _Decimal once a "."
+            ' is typed. For example, _Length 5, _Decimal 2 and text "-12." give
+            ' MaxLength = 5 + 1 + 3 = 9.
+            Dim MaxLength As Integer = _Length
             ' The minus key is accepted only when _Negative is False and the text has no "-" yet.
             If _Negative = False Then
-                Number = "-"
+                MinusSign = "-"
             Else
-                Number = Nothing
+                MinusSign = Nothing
             End If
             If _TextBox.Text.Contains("-") Then
-                Z += 1
+                MaxLength += 1
             End If
             If _Decimal > 0 Then
-                S = "."
+                DecimalPoint = "."
                 If _TextBox.Text.Contains(".") Then
-                    Z += 1 + (_Decimal)
+                    MaxLength += 1 + _Decimal
                 Else
                     ' With no "." yet and the whole-number part full, a "." is still accepted:
                     ' returning leaves Handled False. For example, "12345" with _Length 5 takes a
                     ' "." and then allows two more digits.
-                    If _TextBox.Text.Length = Z Then
+                    If _TextBox.Text.Length = MaxLength Then
                         If e.KeyChar = "." Then
                             Return
                         End If
                     End If
                 End If
             Else
-                S = Nothing
+                DecimalPoint = Nothing
             End If
-            If _TextBox.Text.Length < Z Then
+            If _TextBox.Text.Length < MaxLength Then
                 ' Inside an If, = compares rather than assigns, so while Handled is still False
                 ' this test is true only for a digit key.
-                If (e.Handled = Not Char.IsDigit(e.KeyChar)) Or Asc(e.KeyChar) = 8 Or e.KeyChar = S Or (e.KeyChar = Number And _TextBox.Text.IndexOf("-") = -1) Then
+                If (e.Handled = Not Char.IsDigit(e.KeyChar)) Or e.KeyChar = ControlChars.Back Or e.KeyChar = DecimalPoint Or (e.KeyChar = MinusSign And _TextBox.Text.IndexOf("-") = -1) Then
                     ' The fraction length is measured on the whole text, not at the caret. Once it
                     ' has _Decimal digits, every further key is blocked.
                     If _TextBox.Text.Contains(".") Then
@@ -295,7 +294,7 @@ Public Class CLS_DataAccessLayer
                     e.KeyChar = ""
                 End If
             Else
-                ' At Z characters every printable key is blocked.
+                ' At MaxLength characters every printable key is blocked.
                 e.Handled = True
             End If
         End If

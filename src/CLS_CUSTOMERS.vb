@@ -30,16 +30,13 @@ Public Class CLS_CUSTOMERS
     End Property
 
 
-    Dim _SocialStatus As String
-    ''' <summary>
-    ''' Backed by a string but exposed as a Byte, so every read and write converts between the two.
-    ''' </summary>
+    Dim _SocialStatus As Byte
     Public Property SocialStatus() As Byte
         Get
-            Return CByte(_SocialStatus)
+            Return _SocialStatus
         End Get
         Set(ByVal value As Byte)
-            _SocialStatus = CStr(value)
+            _SocialStatus = value
         End Set
     End Property
 
@@ -165,7 +162,7 @@ Public Class CLS_CUSTOMERS
         ' P(9) declares ten slots, 0 to 9, one per procedure parameter.
         Dim P(9) As SqlParameter
         P(0) = New SqlParameter("@CustomersName", SqlDbType.NVarChar, 100) With {.Value = CustomersName}
-        P(1) = New SqlParameter("@SocialStatus", SqlDbType.NVarChar, 50) With {.Value = SocialStatus}
+        P(1) = New SqlParameter("@SocialStatus", SqlDbType.Bit) With {.Value = SocialStatus}
         P(2) = New SqlParameter("@CountreID", SqlDbType.Int) With {.Value = CountreID}
         P(3) = New SqlParameter("@CityID", SqlDbType.Int) With {.Value = CityID}
         P(4) = New SqlParameter("@Address", SqlDbType.NVarChar, 100) With {.Value = Address}

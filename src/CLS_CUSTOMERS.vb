@@ -129,20 +129,11 @@ Public Class CLS_CUSTOMERS
 
 #Region "Select"
     Public Function Select_Cities() As DataTable
-        Dim Dt As New DataTable
-
-        Dt.Clear()
-
-        Dt = SelectDataQuery("Select CityID,CityName From Cities ", Nothing)
-
-        Return Dt
+        Return SelectDataQuery("Select CityID,CityName From Cities ", Nothing)
     End Function
     Public Function Select_Customers() As DataTable
-        Dim Dt As New DataTable
-        Dt.Clear()
-
         ' The inner join leaves out customers whose CityID has no row in Cities.
-        Dt = SelectDataQuery("SELECT dbo.Customers.CustomersID, dbo.Customers.CustomersName, dbo.Customers.SocialStatus, dbo.Customers.CountreID, dbo.Customers.CityID, dbo.Cities.CityName, dbo.Customers.Address, dbo.Customers.Mobile, 
+        Dim Dt As DataTable = SelectDataQuery("SELECT dbo.Customers.CustomersID, dbo.Customers.CustomersName, dbo.Customers.SocialStatus, dbo.Customers.CountreID, dbo.Customers.CityID, dbo.Cities.CityName, dbo.Customers.Address, dbo.Customers.Mobile, 
                             dbo.Customers.Email, dbo.Customers.DateAgree, dbo.Customers.Notee, dbo.Customers.Cust_image
                             FROM dbo.Customers INNER JOIN
                             dbo.Cities ON dbo.Customers.CityID = dbo.Cities.CityID ", Nothing)
@@ -250,41 +241,25 @@ Public Class CLS_CUSTOMERS
 
 
 #Region "SearchCustomers"
-    ''' <summary>
-    ''' Runs the SearchCustomers procedure through a separate CLS_DataAccessLayer instance rather
-    ''' than this one.
-    ''' </summary>
     Public Function Search_Customers(ByVal CustomersID As Integer) As DataTable
-        Dim MyData As New CLS_DataAccessLayer
         Dim P(0) As SqlParameter
         P(0) = New SqlParameter("@CustomersID", SqlDbType.Int) With {.Value = CustomersID}
 
-        Dim Dt As New DataTable
-        Dt.Clear()
-
-        Dt = MyData.SelectDataStored("SearchCustomers", P)
-
-        Return Dt
+        Return SelectDataStored("SearchCustomers", P)
 
     End Function
 #End Region
 
 #Region "SearchCustomersBetweenDate"
     Public Function SearchBetweenTwoDate_Customers(ByVal DateAgree As Date, ByVal DateAgree2 As Date) As DataTable
-        Dim MyData As New CLS_DataAccessLayer
         Dim P(1) As SqlParameter
         P(0) = New SqlParameter("@DateAgree", SqlDbType.Date) With {.Value = DateAgree}
         P(1) = New SqlParameter("@DateAgree2", SqlDbType.Date) With {.Value = DateAgree2}
 
-        Dim Dt As New DataTable
-        Dt.Clear()
-
         ' Both ends are inclusive and the Date type drops the time. For example, 1 March to 31
         ' March returns rows dated on either day. If the first date is later than the second, no
         ' rows match. The result has no CustomersID and no CityName.
-        Dt = MyData.SelectDataQuery("Select CustomersName,SocialStatus,CountreID,CityID,Address,Mobile,Email,DateAgree,Notee,Cust_image From Customers Where DateAgree >= @DateAgree And DateAgree <= @DateAgree2   ", P)
-
-        Return Dt
+        Return SelectDataQuery("Select CustomersName,SocialStatus,CountreID,CityID,Address,Mobile,Email,DateAgree,Notee,Cust_image From Customers Where DateAgree >= @DateAgree And DateAgree <= @DateAgree2   ", P)
 
     End Function
 #End Region
@@ -296,15 +271,11 @@ Public Class CLS_CUSTOMERS
     ''' properties.
     ''' </summary>
     Public Function Search_Customers() As DataTable
-        Dim MyData As New CLS_DataAccessLayer
         Dim P(0) As SqlParameter
         P(0) = New SqlParameter("@CustomersID", SqlDbType.Int) With {.Value = CustomersID}
 
 
-        Dim Dt As New DataTable
-        Dt.Clear()
-
-        Dt = MyData.SelectDataQuery("Select CustomersID,CustomersName,SocialStatus,CountreID,CityID,Address,Mobile,Email,DateAgree,Notee,Cust_image From Customers Where CustomersID  =  @CustomersID ", P)
+        Dim Dt As DataTable = SelectDataQuery("Select CustomersID,CustomersName,SocialStatus,CountreID,CityID,Address,Mobile,Email,DateAgree,Notee,Cust_image From Customers Where CustomersID  =  @CustomersID ", P)
 
         ' Properties are filled only when a row is found. Otherwise they keep whatever values they
         ' held before.
@@ -350,9 +321,7 @@ Public Class CLS_CUSTOMERS
         Dim P(0) As SqlParameter
         P(0) = New SqlParameter("@SocialStatus", SqlDbType.Bit) With {.Value = SocialStatus}
 
-        Select_Count_CustomersID = CInt(ExecuteScalarQuery("Select Count(CustomersID) From Customers Where SocialStatus  =  @SocialStatus ", P))
-
-        Return Select_Count_CustomersID
+        Return CInt(ExecuteScalarQuery("Select Count(CustomersID) From Customers Where SocialStatus  =  @SocialStatus ", P))
     End Function
 #End Region
 

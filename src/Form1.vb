@@ -72,9 +72,7 @@ Public Class Form1
         End If
     End Sub
     Private Sub Fill_Cmb_Cities()
-        Dim _DataTable As New DataTable
-        _DataTable.Clear()
-        _DataTable = _cls_customers.Select_Cities
+        Dim _DataTable As DataTable = _cls_customers.Select_Cities
         If _DataTable.Rows.Count > 0 Then
             With Cmbcitycode
                 .DataSource = _DataTable
@@ -84,9 +82,7 @@ Public Class Form1
         End If
     End Sub
     Private Sub Fill_Lst_Cities()
-        Dim _DataTable As New DataTable
-        _DataTable.Clear()
-        _DataTable = _cls_customers.Select_Cities
+        Dim _DataTable As DataTable = _cls_customers.Select_Cities
         If _DataTable.Rows.Count > 0 Then
             With ListBox1
                 .DataSource = _DataTable
@@ -167,9 +163,7 @@ Public Class Form1
         PbCust_image.Image = Nothing
     End Sub
     Private Sub Fill_Tools_DataBindings()
-        Dim _DataTable As New DataTable
-        _DataTable.Clear()
-        _DataTable = _cls_customers.Select_Customers
+        Dim _DataTable As DataTable = _cls_customers.Select_Customers
         ' Control i binds its property ListOfDataMember(i) to column ListOfDataField(i). The three
         ' arrays must stay the same length and order.
         Dim ListOfControls As Control() = {LblCustomersID, TxtCustomersName, Chkstatus, Cmbcitycode, TxtAddress, TxtMobile, TxtEmail, DtpDateAgree, TxtNotee, PbCust_image}
@@ -223,7 +217,6 @@ Public Class Form1
         _cls_customers.No_Using_Char(e, TxtMobile, 10, 2, False)
     End Sub
     Private Function Tools_IsNotNull() As Byte
-        Dim _cls_customers As New CLS_CUSTOMERS
         Dim ListOfControls As Control() = {LblCustomersID, TxtCustomersName, Cmbcitycode, TxtAddress, TxtMobile, TxtEmail, DtpDateAgree, TxtNotee, PbCust_image}
         Dim ListOfMessages As String() = {"رقم العميل", "اسم العميل", "اسم المدينة", "العنوان", "التلفون", "البريد", "العمر", "مذكرة", "الصورة "}
         Return _cls_customers.Tools_IsNotNull(ListOfControls, ListOfMessages, Now)
@@ -232,8 +225,6 @@ Public Class Form1
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         ' Any nonzero result from the check stops the save.
         If Tools_IsNotNull() > 0 Then Exit Sub
-
-        Dim _cls_customers As New CLS_CUSTOMERS
 
         ' A nonzero count for the trimmed name in CustomersName stops the save.
         If _cls_customers.Ascertain_Items_Count("CustomersName", "Customers", TxtCustomersName.Text.Trim, "بيانات السجل موجودة من السابق") > 0 Then Exit Sub
@@ -343,9 +334,7 @@ Public Class Form1
     Private Sub Search_Customers()
         ' Val reads leading digits only. "12abc" searches ID 12 and "abc" searches ID 0.
         _cls_customers.CustomersID = Val(TxtSearch.Text)
-        Dim _dt As New DataTable
-        _dt.Clear()
-        _dt = _cls_customers.Search_Customers()
+        Dim _dt As DataTable = _cls_customers.Search_Customers()
         If _dt.Rows.Count > 0 Then
             ' The fields are filled from _cls_customers properties, not from the rows of _dt.
             LblCustomersID.Text = _cls_customers.CustomersID.ToString

@@ -126,7 +126,7 @@ Public Class Form1
         Fill_Lst_Cities()
         ' Starts half a screen height above the top edge and nearly transparent so Timer1 can
         ' slide it in. Example: a 1080 px screen gives Top = -540.
-        Me.Top = -(Val(Screen.PrimaryScreen.Bounds.Height) / 2)
+        Me.Top = -(Screen.PrimaryScreen.Bounds.Height / 2)
         ' Mono centres a CenterScreen form again after Load, which would undo this Top; Manual keeps it.
         Me.StartPosition = FormStartPosition.Manual
         Me.Opacity = 0.01
@@ -150,7 +150,7 @@ Public Class Form1
         ' Stops once Top passes the vertically centred position. Example: a 1080 px screen with
         ' the form 547 px high stops after Top > 266.5, which is 81 ticks of 10 px from -540,
         ' about 2 s at 25 ms.
-        If Me.Top > Val(Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2 Then
+        If Me.Top > (Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2 Then
             Timer1.Enabled = False
             Me.Opacity = 1
 
@@ -209,8 +209,7 @@ Public Class Form1
     Private Sub Fill_Tools_CurrentRow()
         Dim _ListofControls As Control() = {LblCustomersID, TxtCustomersName, Chkstatus, TxtCountreID, TxtCityID, Cmbcitycode, TxtAddress, TxtMobile, TxtEmail, DtpDateAgree, TxtNotee, PbCust_image}
         Dim _ListofProperty As String() = {"CustomersID", "CustomersName", "SocialStatus", "CountreID", "CityID", "CityName", "Address", "Mobile", "Email", "DateAgree", "Notee", "Cust_image"}
-        ' 12 is the length of both arrays and must change with them.
-        _cls_customers.Fill_Tools_CurrentRow(_ListofControls, DGV_Customers, _ListofProperty, 12)
+        _cls_customers.Fill_Tools_CurrentRow(_ListofControls, DGV_Customers, _ListofProperty, _ListofControls.Length)
     End Sub
 
     Private Sub TxtMobile_KeyPress(sender As Object, e As KeyPressEventArgs) Handles TxtMobile.KeyPress
@@ -238,7 +237,7 @@ Public Class Form1
         Else
             _imageArray = Nothing
         End If
-        _cls_customers.Add_Record(TxtCustomersName.Text, Chkstatus.CheckState, TxtCountreID.Text, TxtCityID.Text, TxtAddress.Text, TxtMobile.Text, TxtEmail.Text, DtpDateAgree.Value, TxtNotee.Text, _imageArray)
+        _cls_customers.Add_Record(TxtCustomersName.Text, Chkstatus.Checked, TxtCountreID.Text, TxtCityID.Text, TxtAddress.Text, TxtMobile.Text, TxtEmail.Text, DtpDateAgree.Value, TxtNotee.Text, _imageArray)
         MsgBox("تم إضافة السجل بنجاح", MsgBoxStyle.Information, "حفظ")
         ' Re-running the load refills the city lists and the grid, and also restarts the slide-in
         ' from above the screen.
@@ -338,15 +337,15 @@ Public Class Form1
         If _dt.Rows.Count > 0 Then
             ' The fields are filled from _cls_customers properties, not from the rows of _dt.
             LblCustomersID.Text = _cls_customers.CustomersID.ToString
-            TxtCustomersName.Text = _cls_customers.CustomersName.ToString
+            TxtCustomersName.Text = _cls_customers.CustomersName
             Chkstatus.Checked = _cls_customers.SocialStatus
             TxtCountreID.Text = _cls_customers.CountreID.ToString
             TxtCityID.Text = _cls_customers.CityID.ToString
-            TxtAddress.Text = _cls_customers.Address.ToString
-            TxtMobile.Text = _cls_customers.Mobile.ToString
-            TxtEmail.Text = _cls_customers.Email.ToString
-            DtpDateAgree.Value = _cls_customers.DateAgree.ToString
-            TxtNotee.Text = _cls_customers.Notee.ToString
+            TxtAddress.Text = _cls_customers.Address
+            TxtMobile.Text = _cls_customers.Mobile
+            TxtEmail.Text = _cls_customers.Email
+            DtpDateAgree.Value = _cls_customers.DateAgree
+            TxtNotee.Text = _cls_customers.Notee
 
 
             Dim ImageArray As Byte()

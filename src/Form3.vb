@@ -14,7 +14,7 @@ Public Class Form3
         LblCustomersID.Text = Form1._cls_customers.CustomersID
         TxtCustomersName.Text = Form1._cls_customers.CustomersName
         ' Any nonzero status shows as checked.
-        ChkSocialStatus.Checked = If(Form1._cls_customers.SocialStatus = 0, False, True)
+        ChkSocialStatus.Checked = Form1._cls_customers.SocialStatus <> 0
         TxtCountreID.Text = Form1._cls_customers.CountreID
         TxtCityID.Text = Form1._cls_customers.CityID
         TxtAddress.Text = Form1._cls_customers.Address
@@ -39,8 +39,7 @@ Public Class Form3
             arrImage = Nothing
         End If
 
-        ' CheckState passes as a number: Unchecked is 0, Checked is 1.
-        Form1._cls_customers.Update_Record(TxtCustomersName.Text, ChkSocialStatus.CheckState, TxtCountreID.Text, TxtCityID.Text, TxtAddress.Text, TxtMobile.Text, TxtEmail.Text, DtpDateAgree.Value, TxtNotee.Text, arrImage, LblCustomersID.Text)
+        Form1._cls_customers.Update_Record(TxtCustomersName.Text, ChkSocialStatus.Checked, TxtCountreID.Text, TxtCityID.Text, TxtAddress.Text, TxtMobile.Text, TxtEmail.Text, DtpDateAgree.Value, TxtNotee.Text, arrImage, LblCustomersID.Text)
         MsgBox("تم تحديث السجل بنجاح", MsgBoxStyle.Information, "تحديث")
         ' The main list reloads after the update so it shows the saved values.
         Form1._load()

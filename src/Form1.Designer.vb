@@ -33,7 +33,7 @@ Partial Class Form1
         Me.DateAgreeLbl = New System.Windows.Forms.Label()
         Me.NoteeLbl = New System.Windows.Forms.Label()
         Me.Cust_imageLbl = New System.Windows.Forms.Label()
-        Me.creditLbl = New System.Windows.Forms.Label()
+        Me.CityNameLbl = New System.Windows.Forms.Label()
         Me.statusLbl = New System.Windows.Forms.Label()
         Me.LblCustomersID = New System.Windows.Forms.Label()
         Me.TxtCustomersName = New System.Windows.Forms.TextBox()
@@ -60,15 +60,15 @@ Partial Class Form1
         Me.btnNext = New System.Windows.Forms.Button()
         Me.btnSearch = New System.Windows.Forms.Button()
         Me.TxtSearch = New System.Windows.Forms.TextBox()
-        Me.ListBox1 = New System.Windows.Forms.ListBox()
+        Me.LstCities = New System.Windows.Forms.ListBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.Label1 = New System.Windows.Forms.Label()
-        Me.Label3 = New System.Windows.Forms.Label()
-        Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
-        Me.Button2 = New System.Windows.Forms.Button()
-        Me.Button1 = New System.Windows.Forms.Button()
-        Me.DateTimePicker1 = New System.Windows.Forms.DateTimePicker()
-        Me.Button3 = New System.Windows.Forms.Button()
+        Me.DeleteImageLbl = New System.Windows.Forms.Label()
+        Me.TmrSlideIn = New System.Windows.Forms.Timer(Me.components)
+        Me.btnGet = New System.Windows.Forms.Button()
+        Me.btnSet = New System.Windows.Forms.Button()
+        Me.DtpDateAgree2 = New System.Windows.Forms.DateTimePicker()
+        Me.btnCount = New System.Windows.Forms.Button()
         Me.LblCount = New System.Windows.Forms.Label()
         CType(Me.PbCust_image, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.DGV_Customers, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -164,14 +164,14 @@ Partial Class Form1
         Me.Cust_imageLbl.Text = "الصور"
         Me.Cust_imageLbl.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'creditLbl
+        'CityNameLbl
         '
-        Me.creditLbl.Location = New System.Drawing.Point(10, 310)
-        Me.creditLbl.Name = "creditLbl"
-        Me.creditLbl.Size = New System.Drawing.Size(120, 23)
-        Me.creditLbl.TabIndex = 10
-        Me.creditLbl.Text = "اسم المدينة"
-        Me.creditLbl.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.CityNameLbl.Location = New System.Drawing.Point(10, 310)
+        Me.CityNameLbl.Name = "CityNameLbl"
+        Me.CityNameLbl.Size = New System.Drawing.Size(120, 23)
+        Me.CityNameLbl.TabIndex = 10
+        Me.CityNameLbl.Text = "اسم المدينة"
+        Me.CityNameLbl.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'statusLbl
         '
@@ -398,14 +398,14 @@ Partial Class Form1
         Me.TxtSearch.Size = New System.Drawing.Size(300, 24)
         Me.TxtSearch.TabIndex = 36
         '
-        'ListBox1
+        'LstCities
         '
-        Me.ListBox1.FormattingEnabled = True
-        Me.ListBox1.ItemHeight = 17
-        Me.ListBox1.Location = New System.Drawing.Point(986, 309)
-        Me.ListBox1.Name = "ListBox1"
-        Me.ListBox1.Size = New System.Drawing.Size(120, 140)
-        Me.ListBox1.TabIndex = 37
+        Me.LstCities.FormattingEnabled = True
+        Me.LstCities.ItemHeight = 17
+        Me.LstCities.Location = New System.Drawing.Point(986, 309)
+        Me.LstCities.Name = "LstCities"
+        Me.LstCities.Size = New System.Drawing.Size(120, 140)
+        Me.LstCities.TabIndex = 37
         '
         'Label2
         '
@@ -429,49 +429,49 @@ Partial Class Form1
         Me.Label1.Text = "بينات العميل"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Label3
+        'DeleteImageLbl
         '
-        Me.Label3.Location = New System.Drawing.Point(983, 283)
-        Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(120, 23)
-        Me.Label3.TabIndex = 8
-        Me.Label3.Text = " حذف الصور "
-        Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.DeleteImageLbl.Location = New System.Drawing.Point(983, 283)
+        Me.DeleteImageLbl.Name = "DeleteImageLbl"
+        Me.DeleteImageLbl.Size = New System.Drawing.Size(120, 23)
+        Me.DeleteImageLbl.TabIndex = 8
+        Me.DeleteImageLbl.Text = " حذف الصور "
+        Me.DeleteImageLbl.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
-        'Button2
+        'btnGet
         '
-        Me.Button2.Location = New System.Drawing.Point(310, 504)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(75, 38)
-        Me.Button2.TabIndex = 39
-        Me.Button2.Text = "GET"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btnGet.Location = New System.Drawing.Point(310, 504)
+        Me.btnGet.Name = "btnGet"
+        Me.btnGet.Size = New System.Drawing.Size(75, 38)
+        Me.btnGet.TabIndex = 39
+        Me.btnGet.Text = "GET"
+        Me.btnGet.UseVisualStyleBackColor = True
         '
-        'Button1
+        'btnSet
         '
-        Me.Button1.Location = New System.Drawing.Point(215, 504)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 38)
-        Me.Button1.TabIndex = 40
-        Me.Button1.Text = "SET"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnSet.Location = New System.Drawing.Point(215, 504)
+        Me.btnSet.Name = "btnSet"
+        Me.btnSet.Size = New System.Drawing.Size(75, 38)
+        Me.btnSet.TabIndex = 40
+        Me.btnSet.Text = "SET"
+        Me.btnSet.UseVisualStyleBackColor = True
         '
-        'DateTimePicker1
+        'DtpDateAgree2
         '
-        Me.DateTimePicker1.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
-        Me.DateTimePicker1.Location = New System.Drawing.Point(302, 250)
-        Me.DateTimePicker1.Name = "DateTimePicker1"
-        Me.DateTimePicker1.Size = New System.Drawing.Size(128, 24)
-        Me.DateTimePicker1.TabIndex = 19
+        Me.DtpDateAgree2.Format = System.Windows.Forms.DateTimePickerFormat.[Short]
+        Me.DtpDateAgree2.Location = New System.Drawing.Point(302, 250)
+        Me.DtpDateAgree2.Name = "DtpDateAgree2"
+        Me.DtpDateAgree2.Size = New System.Drawing.Size(128, 24)
+        Me.DtpDateAgree2.TabIndex = 19
         '
-        'Button3
+        'btnCount
         '
-        Me.Button3.Location = New System.Drawing.Point(821, 515)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(75, 23)
-        Me.Button3.TabIndex = 41
-        Me.Button3.Text = "استعلام"
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.btnCount.Location = New System.Drawing.Point(821, 515)
+        Me.btnCount.Name = "btnCount"
+        Me.btnCount.Size = New System.Drawing.Size(75, 23)
+        Me.btnCount.TabIndex = 41
+        Me.btnCount.Text = "استعلام"
+        Me.btnCount.UseVisualStyleBackColor = True
         '
         'LblCount
         '
@@ -489,10 +489,10 @@ Partial Class Form1
         Me.BackColor = System.Drawing.Color.DarkOrange
         Me.ClientSize = New System.Drawing.Size(1118, 547)
         Me.Controls.Add(Me.LblCount)
-        Me.Controls.Add(Me.Button3)
-        Me.Controls.Add(Me.Button1)
-        Me.Controls.Add(Me.Button2)
-        Me.Controls.Add(Me.ListBox1)
+        Me.Controls.Add(Me.btnCount)
+        Me.Controls.Add(Me.btnSet)
+        Me.Controls.Add(Me.btnGet)
+        Me.Controls.Add(Me.LstCities)
         Me.Controls.Add(Me.Label1)
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.CustomersIDLbl)
@@ -503,10 +503,10 @@ Partial Class Form1
         Me.Controls.Add(Me.MobileLbl)
         Me.Controls.Add(Me.EmailLbl)
         Me.Controls.Add(Me.DateAgreeLbl)
-        Me.Controls.Add(Me.Label3)
+        Me.Controls.Add(Me.DeleteImageLbl)
         Me.Controls.Add(Me.NoteeLbl)
         Me.Controls.Add(Me.Cust_imageLbl)
-        Me.Controls.Add(Me.creditLbl)
+        Me.Controls.Add(Me.CityNameLbl)
         Me.Controls.Add(Me.statusLbl)
         Me.Controls.Add(Me.LblCustomersID)
         Me.Controls.Add(Me.TxtCustomersName)
@@ -515,7 +515,7 @@ Partial Class Form1
         Me.Controls.Add(Me.TxtAddress)
         Me.Controls.Add(Me.TxtMobile)
         Me.Controls.Add(Me.TxtEmail)
-        Me.Controls.Add(Me.DateTimePicker1)
+        Me.Controls.Add(Me.DtpDateAgree2)
         Me.Controls.Add(Me.DtpDateAgree)
         Me.Controls.Add(Me.TxtNotee)
         Me.Controls.Add(Me.PbCust_image)
@@ -584,16 +584,16 @@ Partial Class Form1
     Friend WithEvents DateAgreeLbl As Label
     Friend WithEvents NoteeLbl As Label
     Friend WithEvents Cust_imageLbl As Label
-    Friend WithEvents creditLbl As Label
+    Friend WithEvents CityNameLbl As Label
     Friend WithEvents statusLbl As Label
-    Friend WithEvents ListBox1 As ListBox
+    Friend WithEvents LstCities As ListBox
     Friend WithEvents Label2 As Label
     Friend WithEvents Label1 As Label
-    Friend WithEvents Label3 As Label
-    Friend WithEvents Timer1 As Timer
-    Friend WithEvents Button2 As Button
-    Friend WithEvents Button1 As Button
-    Friend WithEvents DateTimePicker1 As DateTimePicker
-    Friend WithEvents Button3 As Button
+    Friend WithEvents DeleteImageLbl As Label
+    Friend WithEvents TmrSlideIn As Timer
+    Friend WithEvents btnGet As Button
+    Friend WithEvents btnSet As Button
+    Friend WithEvents DtpDateAgree2 As DateTimePicker
+    Friend WithEvents btnCount As Button
     Friend WithEvents LblCount As Label
 End Class

@@ -84,7 +84,7 @@ Public Class Form1
     Private Sub Fill_Lst_Cities()
         Dim _DataTable As DataTable = _cls_customers.Select_Cities
         If _DataTable.Rows.Count > 0 Then
-            With ListBox1
+            With LstCities
                 .DataSource = _DataTable
                 .DisplayMember = "CityName"
                 .ValueMember = "CityID"
@@ -124,14 +124,14 @@ Public Class Form1
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Fill_Cmb_Cities()
         Fill_Lst_Cities()
-        ' Starts half a screen height above the top edge and nearly transparent so Timer1 can
+        ' Starts half a screen height above the top edge and nearly transparent so TmrSlideIn can
         ' slide it in. Example: a 1080 px screen gives Top = -540.
         Me.Top = -(Screen.PrimaryScreen.Bounds.Height / 2)
         ' Mono centres a CenterScreen form again after Load, which would undo this Top; Manual keeps it.
         Me.StartPosition = FormStartPosition.Manual
         Me.Opacity = 0.01
-        Timer1.Enabled = True
-        Timer1.Interval = 25
+        TmrSlideIn.Enabled = True
+        TmrSlideIn.Interval = 25
         _load()
 
     End Sub
@@ -145,13 +145,13 @@ Public Class Form1
         Me.Dispose()
     End Sub
 
-    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+    Private Sub TmrSlideIn_Tick(sender As Object, e As EventArgs) Handles TmrSlideIn.Tick
         Me.Top = Me.Top + 10
         ' Stops once Top passes the vertically centred position. Example: a 1080 px screen with
         ' the form 547 px high stops after Top > 266.5, which is 81 ticks of 10 px from -540,
         ' about 2 s at 25 ms.
         If Me.Top > (Screen.PrimaryScreen.Bounds.Height - Me.Height) / 2 Then
-            Timer1.Enabled = False
+            TmrSlideIn.Enabled = False
             Me.Opacity = 1
 
         End If
@@ -159,7 +159,7 @@ Public Class Form1
         Me.Opacity = Me.Opacity + 0.015
     End Sub
 
-    Private Sub Label3_Click(sender As Object, e As EventArgs) Handles Label3.Click
+    Private Sub DeleteImageLbl_Click(sender As Object, e As EventArgs) Handles DeleteImageLbl.Click
         PbCust_image.Image = Nothing
     End Sub
     Private Sub Fill_Tools_DataBindings()
@@ -309,7 +309,7 @@ Public Class Form1
         DtpDateAgree.Value = _cls_customers.DateAgree
         TxtNotee.Text = _cls_customers.Notee
     End Sub
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub btnSet_Click(sender As Object, e As EventArgs) Handles btnSet.Click
         Set_Value()
     End Sub
 
@@ -322,12 +322,12 @@ Public Class Form1
     Private Sub Fill_dgv_2Date_Customers()
         With DGV_Customers
             ' DtpDateAgree is also the record's date field. Here it serves as the start of the
-            ' range and DateTimePicker1 as the end.
-            .DataSource = _cls_customers.SearchBetweenTwoDate_Customers(DtpDateAgree.Value, DateTimePicker1.Value)
+            ' range and DtpDateAgree2 as the end.
+            .DataSource = _cls_customers.SearchBetweenTwoDate_Customers(DtpDateAgree.Value, DtpDateAgree2.Value)
         End With
     End Sub
     ' Mono raises no CloseUp; it gives the picker the focus back as its calendar closes.
-    Private Sub DateTimePicker1_CloseUp(sender As Object, e As EventArgs) Handles DateTimePicker1.CloseUp, DateTimePicker1.GotFocus
+    Private Sub DtpDateAgree2_CloseUp(sender As Object, e As EventArgs) Handles DtpDateAgree2.CloseUp, DtpDateAgree2.GotFocus
         Fill_dgv_2Date_Customers()
     End Sub
     Private Sub Search_Customers()
@@ -374,12 +374,12 @@ Public Class Form1
     Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
         Search_Customers()
     End Sub
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+    Private Sub btnCount_Click(sender As Object, e As EventArgs) Handles btnCount.Click
         _cls_customers.SocialStatus = Chkstatus.Checked
         LblCount.Text = _cls_customers.Select_Count_CustomersID
     End Sub
 
-    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub btnGet_Click(sender As Object, e As EventArgs) Handles btnGet.Click
         Get_Value()
     End Sub
 End Class

@@ -28,7 +28,7 @@ Public Class Form1Tests
         Added("Start " & Guid.NewGuid.ToString)
         Dim main = Shown()
         Dim cities = Customers.Select_Cities.Rows.Count
-        Assert.Equal({cities, cities}, {main.Cmbcitycode.Items.Count, main.ListBox1.Items.Count})
+        Assert.Equal({cities, cities}, {main.Cmbcitycode.Items.Count, main.LstCities.Items.Count})
         Assert.Equal(Customers.Select_Customers.Rows.Count, main.DGV_Customers.Rows.Count)
         Assert.Equal("اسم العميل", main.DGV_Customers.Columns("CustomersName").HeaderText)
         Assert.Equal({"CountreID", "CityID", "Notee", "Cust_image"}, main.DGV_Customers.Columns.Cast(Of DataGridViewColumn).Where(Function(c) Not c.Visible).Select(Function(c) c.Name))
@@ -36,7 +36,7 @@ Public Class Form1Tests
         Assert.False(main.TxtCustomersName.Enabled)
         Assert.True(main.Top < 0 AndAlso main.Opacity < 0.1)
         Dim until = Now.AddSeconds(10)
-        While main.Timer1.Enabled AndAlso Now < until
+        While main.TmrSlideIn.Enabled AndAlso Now < until
             Application.DoEvents()
         End While
         Assert.Equal(1.0, main.Opacity)
@@ -47,7 +47,7 @@ Public Class Form1Tests
     Sub A_grid_row_click_shows_every_field_of_its_customer()
         Dim id = Added("Show " & Guid.NewGuid.ToString, False, #2023-07-08#)
         Dim main = Shown()
-        Raise(main.Label3, "OnClick")
+        Raise(main.DeleteImageLbl, "OnClick")
         Assert.Null(main.PbCust_image.Image)
         ClickRow(main, id)
         Assert.Equal({CStr(id), Stored(id, "CustomersName"), "7", "2", "Aden", "Street 1", "0123456789", "a@b.c", "note"},
@@ -143,7 +143,7 @@ Public Class Form1Tests
     Sub Search_by_number_shows_the_customer_or_clears_the_fields()
         Dim id = Added("Search " & Guid.NewGuid.ToString)
         Dim main = Shown()
-        Raise(main.Label3, "OnClick")
+        Raise(main.DeleteImageLbl, "OnClick")
         main.TxtSearch.Text = CStr(id)
         main.btnSearch.PerformClick()
         Assert.Equal({Stored(id, "CustomersName"), 1}, {main.TxtCustomersName.Text, main.DGV_Customers.Rows.Count})
@@ -161,8 +161,8 @@ Public Class Form1Tests
         Next
         Dim main = Shown()
         main.DtpDateAgree.Value = #1990-01-01#
-        main.DateTimePicker1.Value = #1990-01-10#
-        Assert.True(main.DateTimePicker1.Focus())
+        main.DtpDateAgree2.Value = #1990-01-10#
+        Assert.True(main.DtpDateAgree2.Focus())
         Assert.Equal({tag & "01", tag & "05", tag & "10"}, Names(main))
     End Sub
 
@@ -173,7 +173,7 @@ Public Class Form1Tests
         Dim main = Shown()
         For Each status In {True, False}
             main.Chkstatus.Checked = status
-            main.Button3.PerformClick()
+            main.btnCount.PerformClick()
             Assert.Equal(Customers.Select_Customers.Rows.Cast(Of DataRow).Count(Function(r) r("SocialStatus") = status).ToString, main.LblCount.Text)
         Next
     End Sub
@@ -183,10 +183,10 @@ Public Class Form1Tests
         Dim id = Added("Set " & Guid.NewGuid.ToString)
         Dim main = Shown()
         ClickRow(main, id)
-        main.Button1.PerformClick()
+        main.btnSet.PerformClick()
         main.TxtCustomersName.Text = "x"
         main.TxtAddress.Text = "y"
-        main.Button2.PerformClick()
+        main.btnGet.PerformClick()
         Assert.Equal({Stored(id, "CustomersName"), "Street 1"}, {main.TxtCustomersName.Text, main.TxtAddress.Text})
     End Sub
 
